@@ -1,0 +1,2 @@
+Public Class DRARAVIK_GENERAL
+End Class
