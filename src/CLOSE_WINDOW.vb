@@ -31,7 +31,7 @@ Public Class CLOSE_WINDOW
 
     End Sub
 
-    Private Sub EXPD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EXD.Click
+    Private Sub EXD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EXD.Click
 
     End Sub
 End Class
